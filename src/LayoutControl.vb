@@ -8,6 +8,18 @@ Public Class LayoutControl
 
     Private _courseData As CourseData
 
+    Public Sub New()
+        InitializeComponent()
+
+        _courseData = New CourseData
+        '部品を持っている間だけ表示する
+        _moveIcon = New DragIcon
+        _moveIcon.Visible = False
+        Me.Controls.Add(_moveIcon)
+
+        selectRect = New Rectangle(-1, -1, -1, -1)
+    End Sub
+
 #Region "Event"
 
     Public Delegate Sub OnChangeCoursePartsDelegate()
@@ -813,6 +825,18 @@ Public Class LayoutControl
     Public Enum enumMouseMode
         SET_PART = 1
         SELECT_PART
+    End Enum
+
+    Public Enum enumImageType
+        OFF = -1
+        NormalAna0 = 0
+        NormalAna2 = 1
+        NormalAna1 = 2
+        NormalConer = 3
+        BonusConerB = 5
+        BonusAna1B1 = 6
+        BonusAna1B2 = 7
+        BonusConerAB = 8
     End Enum
 
 #End Region
