@@ -16,6 +16,9 @@ Public Class LayoutControl
         _moveIcon = New DragIcon
         _moveIcon.Visible = False
         Me.Controls.Add(_moveIcon)
+        AddHandler _moveIcon.MouseDown, AddressOf MoveIcon_MouseDown
+        AddHandler _moveIcon.MouseMove, AddressOf MoveIcon_MouseMove
+        AddHandler _moveIcon.MouseLeave, AddressOf MoveIcon_MouseLeave
 
         selectRect = New Rectangle(-1, -1, -1, -1)
     End Sub
@@ -530,7 +533,25 @@ Public Class LayoutControl
 
     Protected Overrides Sub OnMouseLeave(ByVal e As System.EventArgs)
         MyBase.OnMouseLeave(e)
-        _moveIcon.Hide()
+        '持っている部品の上に入っただけなら隠さない
+        If Me.ClientRectangle.Contains(Me.PointToClient(Control.MousePosition)) = False Then
+            _moveIcon.Hide()
+        End If
+    End Sub
+
+    '持っている部品の上のマウスは、このコントロールの座標に直して処理する
+    Private Sub MoveIcon_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
+        '置いた部品が隠れた後のドラッグもこのコントロールが受け取る
+        _moveIcon.Capture = False
+        OnMouseDown(New MouseEventArgs(e.Button, e.Clicks, e.X + _moveIcon.Left, e.Y + _moveIcon.Top, e.Delta))
+    End Sub
+
+    Private Sub MoveIcon_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs)
+        OnMouseMove(New MouseEventArgs(e.Button, e.Clicks, e.X + _moveIcon.Left, e.Y + _moveIcon.Top, e.Delta))
+    End Sub
+
+    Private Sub MoveIcon_MouseLeave(ByVal sender As Object, ByVal e As EventArgs)
+        OnMouseLeave(e)
     End Sub
 
     Protected Overrides Sub OnMouseMove(ByVal e As System.Windows.Forms.MouseEventArgs)
