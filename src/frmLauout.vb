@@ -361,6 +361,11 @@ Public Class frmLauout
         End With
     End Sub
 
+    Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
+        '終了
+        Me.Close()
+    End Sub
+
     Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button15.Click
         '簡易スロットコーナー２
         Dim cip As CourseIcon
