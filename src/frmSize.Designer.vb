@@ -75,35 +75,35 @@ Partial Class frmSize
 		'
 		'RadioButton1
 		'
-		Me.RadioButton1.AutoSize = True
-		Me.RadioButton1.Location = New System.Drawing.Point(110, 67)
+		Me.RadioButton1.Location = New System.Drawing.Point(110, 65)
 		Me.RadioButton1.Name = "RadioButton1"
+		Me.RadioButton1.Size = New System.Drawing.Size(75, 24)
 		Me.RadioButton1.TabIndex = 2
 		Me.RadioButton1.Text = "30(cm)"
 		'
 		'RadioButton2
 		'
-		Me.RadioButton2.AutoSize = True
-		Me.RadioButton2.Location = New System.Drawing.Point(180, 67)
+		Me.RadioButton2.Location = New System.Drawing.Point(190, 65)
 		Me.RadioButton2.Name = "RadioButton2"
+		Me.RadioButton2.Size = New System.Drawing.Size(75, 24)
 		Me.RadioButton2.TabIndex = 3
 		Me.RadioButton2.Text = "50(cm)"
 		'
 		'btnOK
 		'
 		Me.btnOK.DialogResult = System.Windows.Forms.DialogResult.OK
-		Me.btnOK.Location = New System.Drawing.Point(80, 100)
+		Me.btnOK.Location = New System.Drawing.Point(70, 100)
 		Me.btnOK.Name = "btnOK"
-		Me.btnOK.Size = New System.Drawing.Size(75, 23)
+		Me.btnOK.Size = New System.Drawing.Size(90, 25)
 		Me.btnOK.TabIndex = 4
 		Me.btnOK.Text = "OK"
 		'
 		'btnCancel
 		'
 		Me.btnCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
-		Me.btnCancel.Location = New System.Drawing.Point(165, 100)
+		Me.btnCancel.Location = New System.Drawing.Point(170, 100)
 		Me.btnCancel.Name = "btnCancel"
-		Me.btnCancel.Size = New System.Drawing.Size(75, 23)
+		Me.btnCancel.Size = New System.Drawing.Size(90, 25)
 		Me.btnCancel.TabIndex = 5
 		Me.btnCancel.Text = "キャンセル"
 		'
@@ -111,7 +111,7 @@ Partial Class frmSize
 		'
 		Me.AcceptButton = Me.btnOK
 		Me.CancelButton = Me.btnCancel
-		Me.ClientSize = New System.Drawing.Size(260, 135)
+		Me.ClientSize = New System.Drawing.Size(275, 135)
 		Me.Controls.Add(Me.Label1)
 		Me.Controls.Add(Me.TextBox1)
 		Me.Controls.Add(Me.Label2)
