@@ -339,6 +339,8 @@ Public Class LayoutControl
         Try
             If System.IO.File.Exists(filename) = True Then
                 Dim formatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
+                'コースファイルに入る型のほかは読み込まない
+                formatter.Binder = New CourseBinder()
 
                 'ファイルを開く
                 stream = System.IO.File.Open(filename, System.IO.FileMode.Open, System.IO.FileAccess.Read)
@@ -362,7 +364,7 @@ Public Class LayoutControl
                 Me.Invalidate()
             End If
         Catch ex As Exception
-            Return
+            Throw
         Finally
             If stream Is Nothing = False Then
                 stream.Close()
@@ -939,6 +941,21 @@ Public Class LayoutControl
             xmlDoc.Save(filename)
 
         End Sub
+
+    End Class
+
+    'コースファイルに入っている型だけを返し、ほかの型はデシリアル化させない
+    Private Class CourseBinder
+        Inherits System.Runtime.Serialization.SerializationBinder
+
+        Public Overrides Function BindToType(ByVal assemblyName As String, ByVal typeName As String) As System.Type
+            For Each t As System.Type In New System.Type() {GetType(CourseData), GetType(BlockImage), GetType(BlockImage(,)), GetType(CourseParts), GetType(Size)}
+                If t.FullName = typeName Then
+                    Return t
+                End If
+            Next
+            Throw New System.Runtime.Serialization.SerializationException(typeName)
+        End Function
 
     End Class
 

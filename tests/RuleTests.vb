@@ -33,13 +33,28 @@ Public Class RuleTests
         End Using
     End Sub
 
-    <Fact> Public Sub LoadingAFileThatIsNoCourseLeavesTheCourseAsItWas()
+    ''' <summary>A type that a course file never holds; it counts how often a stream makes one.</summary>
+    <Serializable> Public Class Stranger
+        Implements ISerializable
+        Public Shared Made As Integer
+        Public Sub New()
+        End Sub
+        Public Sub New(ByVal info As SerializationInfo, ByVal context As StreamingContext)
+            Made += 1
+        End Sub
+        Public Sub GetObjectData(ByVal info As SerializationInfo, ByVal context As StreamingContext) Implements ISerializable.GetObjectData
+        End Sub
+    End Class
+
+    <Fact> Public Sub LoadingAFileThatIsNoCourseFailsAndLeavesTheCourseAsItWas()
         Dim name As String = Path.Combine(NewFolder(), "broken.cur")
         File.WriteAllText(name, "no course")
         Using f As frmLauout = ShowMain()
             f.Button1.PerformClick()
             ClickCell(f.Panel3, 0, 0)
-            f.Panel3.CourseLoad(name)
+            Assert.ThrowsAny(Of SerializationException)(Sub() f.Panel3.CourseLoad(name))
+            Assert.ThrowsAny(Of SerializationException)(Sub() f.Panel3.CourseLoad(WriteCur(New Stranger())))
+            Assert.Equal(0, Stranger.Made)
             f.Panel3.CourseLoad(Path.Combine(NewFolder(), "missing.cur"))
             Assert.Equal(New Size(800, 450), f.Panel3.CourseSize)
             Assert.Equal("1/0", Cells(f.Panel3)("0,0"))
