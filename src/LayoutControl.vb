@@ -564,8 +564,8 @@ Public Class LayoutControl
             If selectRect.X >= 0 Then
                 Dim blockSize As Double
                 blockSize = _screenZoom / 100 * _courseData._blockSize
-                Dim iX As Integer = CInt(Int(e.X / blockSize))
-                Dim iY As Integer = CInt(Int(e.Y / blockSize))
+                Dim iX As Integer = Math.Min(CInt(Int(e.X / blockSize)), _courseData._blockMap.GetLength(0) - 1)
+                Dim iY As Integer = Math.Min(CInt(Int(e.Y / blockSize)), _courseData._blockMap.GetLength(1) - 1)
 
                 selectRect.Width = CInt(iX * blockSize + blockSize - selectRect.X)
                 selectRect.Height = CInt(iY * blockSize + blockSize - selectRect.Y)
@@ -603,8 +603,8 @@ Public Class LayoutControl
                 If e.Button = MouseButtons.Left Then
 
                     blockSize = _screenZoom / 100 * _courseData._blockSize
-                    iX = CInt(Int(e.X / blockSize))
-                    iY = CInt(Int(e.Y / blockSize))
+                    iX = Math.Min(CInt(Int(e.X / blockSize)), _courseData._blockMap.GetLength(0) - 1)
+                    iY = Math.Min(CInt(Int(e.Y / blockSize)), _courseData._blockMap.GetLength(1) - 1)
 
                     selectRect.X = CInt(iX * blockSize)
                     selectRect.Y = CInt(iY * blockSize)

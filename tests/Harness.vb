@@ -58,7 +58,11 @@ Module Harness
     ''' <summary>Sends a mouse event at the centre of cell (cx, cy) to the control under that point.</summary>
     Public Sub Mouse(ByVal grid As LayoutControl, ByVal what As String, ByVal button As MouseButtons, ByVal cx As Integer, ByVal cy As Integer)
         Dim size As Integer = CInt(grid.CourseBlockSize * grid.ScreenZoom / 100)
-        Dim p As New Point(cx * size + size \ 2, cy * size + size \ 2)
+        MouseAt(grid, what, button, New Point(cx * size + size \ 2, cy * size + size \ 2))
+    End Sub
+
+    ''' <summary>Sends a mouse event at point p of the grid to the control under that point.</summary>
+    Public Sub MouseAt(ByVal grid As LayoutControl, ByVal what As String, ByVal button As MouseButtons, ByVal p As Point)
         Dim target As Control = grid
         Dim child As Control = grid.GetChildAtPoint(p, GetChildAtPointSkip.Invisible)
         If child IsNot Nothing Then

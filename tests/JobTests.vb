@@ -83,6 +83,16 @@ Public Class JobTests
             Dim c As Dictionary(Of String, String) = Cells(f.Panel3)
             Assert.Equal({"1/0", "2/0"}, {c("5,5"), c("6,5")})
             Assert.Equal(4, c.Count)
+
+            ' A selection begun and ended in the margin past the last cell takes the last cell.
+            f.Button2.PerformClick()
+            ClickCell(f.Panel3, 15, 8)
+            f.btnSelect.PerformClick()
+            For Each what As String In {"Move", "Down", "Move", "Down"}
+                MouseAt(f.Panel3, what, If(what = "Down", MouseButtons.Left, MouseButtons.None), New Point(805, 455))
+            Next
+            ClickCell(f.Panel3, 0, 3)
+            Assert.Equal("2/0", Cells(f.Panel3)("0,3"))
         End Using
     End Sub
 
