@@ -64,6 +64,7 @@ Public Class DragIcon
 						img.RotateFlip(RotateFlipType.Rotate270FlipNone)
 					End If
 					gr.DrawImage(img, ix * dx, iy * dy, dx, dy)
+					img.Dispose()
 				ElseIf _blockImage(ix, iy).ImageType = -1 Then
 					gr.FillRectangle(Brushes.White, ix * dx, iy * dy, dx, dy)
 				End If

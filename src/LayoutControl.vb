@@ -197,7 +197,7 @@ Public Class LayoutControl
             If iWidth > iHeight Then
                 r = outBmp.Width / (_courseData._blockSize * iWidth)
             Else
-                r = outBmp.Height / (_courseData._blockSize * iHeight)
+                r = (outBmp.Height - 160) / (_courseData._blockSize * iHeight)
             End If
 
             Dim size As Double = r * _courseData._blockSize
@@ -216,6 +216,7 @@ Public Class LayoutControl
                                 ii.RotateFlip(RotateFlipType.Rotate270FlipNone)
                             End If
                             grp.DrawImage(ii, CInt(w * size), CInt(h * size), CInt(size), CInt(size))
+                            ii.Dispose()
                             grp.DrawRectangle(Pens.White, CInt(w * size), CInt(h * size), CInt(size), CInt(size))
                         Else
                             grp.FillRectangle(Brushes.White, CInt(w * size), CInt(h * size), CInt(size), CInt(size))
@@ -250,6 +251,7 @@ Public Class LayoutControl
 
             grp.Dispose()
             outBmp.Save(filename, imgFormat)
+            outBmp.Dispose()
         End If
 
     End Sub
@@ -291,6 +293,7 @@ Public Class LayoutControl
                                 ii.RotateFlip(RotateFlipType.Rotate270FlipNone)
                             End If
                             grp.DrawImage(ii, CInt(w * size), CInt(h * size), CInt(size), CInt(size))
+                            ii.Dispose()
                             grp.DrawRectangle(Pens.White, CInt(w * size), CInt(h * size), CInt(size), CInt(size))
                         Else
                             grp.FillRectangle(Brushes.White, CInt(w * size), CInt(h * size), CInt(size), CInt(size))
@@ -305,6 +308,7 @@ Public Class LayoutControl
 
             grp.Dispose()
             outBmp.Save(filename, imgFormat)
+            outBmp.Dispose()
         End If
 
     End Sub
@@ -486,6 +490,7 @@ Public Class LayoutControl
                                 End If
 
                                 grpBmp.DrawImage(ii, CInt(x * size), CInt(y * size), CInt(size), CInt(size))
+                                ii.Dispose()
                                 grpBmp.DrawRectangle(Pens.Black, CInt(x * size), CInt(y * size), CInt(size), CInt(size))
                             Else
                                 grpBmp.FillRectangle(Brushes.White, CInt(x * size), CInt(y * size), CInt(size), CInt(size))

@@ -190,6 +190,7 @@ Public Class JobTests
     ' 12
     <Fact> Public Sub GifImageHoldsTheCourseAndItsLegend()
         Dim name As String = Path.Combine(NewFolder(), "course.gif")
+        Dim part As Integer
         Using f As frmLauout = ShowMain()
             f.Button4.PerformClick()
             ClickCell(f.Panel3, 0, 0)
@@ -202,7 +203,22 @@ Public Class JobTests
             Assert.Equal(New Size(16 * 32, 9 * 32 + 160), img.Size)
             Dim white As Integer = Color.White.ToArgb()
             Assert.NotEqual(white, img.GetPixel(16, 16).ToArgb())
+            part = img.GetPixel(16, 16).ToArgb()
             Assert.NotEqual(white, img.GetPixel(16, 10 * 32 + 16).ToArgb())
+        End Using
+
+        ' A course as tall as it is wide keeps 32 pixels a cell, so its last cell is in the picture.
+        Using f As frmLauout = ShowMain()
+            f.Panel3.SetCourseSize(New Size(500, 500), 50, False)
+            f.Button4.PerformClick()
+            ClickCell(f.Panel3, 9, 9)
+            name = Path.ChangeExtension(name, ".square.gif")
+            f.SaveFileDialog1.FileName = name
+            AcceptDialog()
+            f.numSaveBmp.PerformClick()
+        End Using
+        Using img As New Bitmap(name)
+            Assert.Equal(part, img.GetPixel(9 * 32 + 16, 9 * 32 + 16).ToArgb())
         End Using
     End Sub
 
