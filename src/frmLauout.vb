@@ -16,12 +16,15 @@ Public Class frmLauout
 	End Sub
 
 	''' <summary>
-	''' Shows the same fixed text for every exception, whatever it is. Returning from the handler
-	''' lets the message loop carry on.
+	''' Shows the same fixed text for every exception, whatever it is. Abort ends the program;
+	''' Retry and Ignore return from the handler and let the message loop carry on.
 	''' </summary>
 	Public Sub OnThreadException(ByVal sender As Object, ByVal t As ThreadExceptionEventArgs)
 		Dim result As DialogResult = DialogResult.Cancel
-		MessageBox.Show("Fatal Error", "Fatal Error", MessageBoxButtons.AbortRetryIgnore, MessageBoxIcon.Stop)
+		result = MessageBox.Show("Fatal Error", "Fatal Error", MessageBoxButtons.AbortRetryIgnore, MessageBoxIcon.Stop)
+		If result = DialogResult.Abort Then
+			Application.Exit()
+		End If
 	End Sub
 
     Public Sub New()
@@ -311,6 +314,7 @@ Public Class frmLauout
             Me.Label2.Text = Panel3.CourseSize.Width.ToString + " x " + Panel3.CourseSize.Height.ToString + "(cm)"
             Me.Label4.Text = Panel3.CourseBlockSize.ToString + "(cm)"
         End If
+        frmSize1.Dispose()
     End Sub
 
     Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
@@ -658,6 +662,7 @@ Public Class frmLauout
             Me.Label2.Text = Panel3.CourseSize.Width.ToString + " x " + Panel3.CourseSize.Height.ToString + "(cm)"
             Me.Label4.Text = Panel3.CourseBlockSize.ToString + "(cm)"
         End If
+        frmSize1.Dispose()
     End Sub
 
 	''' <summary>
