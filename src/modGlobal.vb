@@ -1,4 +1,4 @@
-Module _Module
+Module modGlobal
     ''' <summary>
     ''' An upper bound of 50 gives 51 slots, indexed 0 to 50.
     ''' </summary>
