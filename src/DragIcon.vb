@@ -41,16 +41,16 @@ Public Class DragIcon
 		Dim gr As Graphics = e.Graphics
 
 		If _blockImage Is Nothing Then Return
-		Dim nVertical As Integer = _blockImage.GetLength(0)
-		Dim nHorizontal As Integer = _blockImage.GetLength(1)
+		Dim iWidth As Integer = _blockImage.GetLength(0)
+		Dim iHeight As Integer = _blockImage.GetLength(1)
 
 		' First index runs across the width, second down the height; e.g. Width 100 over 3 columns
 		' gives 33 px cells.
-		Dim dx As Integer = CInt(Width / nVertical)
-		Dim dy As Integer = CInt(Height / nHorizontal)
+		Dim dx As Integer = CInt(Width / iWidth)
+		Dim dy As Integer = CInt(Height / iHeight)
 
-		For ix As Integer = 0 To nVertical - 1
-			For iy As Integer = 0 To nHorizontal - 1
+		For ix As Integer = 0 To iWidth - 1
+			For iy As Integer = 0 To iHeight - 1
 				If Not (_blockImage(ix, iy).Image Is Nothing) Then
 					Dim img As Image
 					' Rotates a copy so the shared source image is not turned again on every

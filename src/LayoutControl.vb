@@ -102,9 +102,9 @@ Public Class LayoutControl
             Next y
         Next x
 
-        If Me.couresBmp Is Nothing = False Then
-            Me.couresBmp.Dispose()
-            Me.couresBmp = Nothing
+        If Me.courseBmp Is Nothing = False Then
+            Me.courseBmp.Dispose()
+            Me.courseBmp = Nothing
         End If
         Me.Invalidate()
         mouseMode = enumMouseMode.SELECT_PART
@@ -159,9 +159,9 @@ Public Class LayoutControl
                 Next y
             Next x
 
-            If Me.couresBmp Is Nothing = False Then
-                Me.couresBmp.Dispose()
-                Me.couresBmp = Nothing
+            If Me.courseBmp Is Nothing = False Then
+                Me.courseBmp.Dispose()
+                Me.courseBmp = Nothing
             End If
 
             Me.Invalidate()
@@ -361,9 +361,9 @@ Public Class LayoutControl
                         End If
                     Next
                 Next
-                If Me.couresBmp Is Nothing = False Then
-                    Me.couresBmp.Dispose()
-                    Me.couresBmp = Nothing
+                If Me.courseBmp Is Nothing = False Then
+                    Me.courseBmp.Dispose()
+                    Me.courseBmp = Nothing
                 End If
                 Me.Invalidate()
             End If
@@ -456,10 +456,10 @@ Public Class LayoutControl
         Dim w As Integer
         Dim h As Integer
         Dim grpBmp As Graphics
-        If Me.couresBmp Is Nothing Then
-            Me.couresBmp = New Bitmap(_courseData._courseSize.Width, _courseData._courseSize.Height)
+        If Me.courseBmp Is Nothing Then
+            Me.courseBmp = New Bitmap(_courseData._courseSize.Width, _courseData._courseSize.Height)
         End If
-        grpBmp = Graphics.FromImage(Me.couresBmp)
+        grpBmp = Graphics.FromImage(Me.courseBmp)
 
         w = CInt(_courseData._courseSize.Width / _courseData._blockSize)
         h = CInt(_courseData._courseSize.Height / _courseData._blockSize)
@@ -510,7 +510,7 @@ Public Class LayoutControl
         Dim ratio As Double = _screenZoom / 100
 
         Dim fRect As Rectangle = New Rectangle(CInt(e.ClipRectangle.X / ratio), CInt(e.ClipRectangle.Y / ratio), CInt(e.ClipRectangle.Width / ratio), CInt(e.ClipRectangle.Height / ratio))
-        g.DrawImage(couresBmp, e.ClipRectangle, fRect, GraphicsUnit.Pixel)
+        g.DrawImage(courseBmp, e.ClipRectangle, fRect, GraphicsUnit.Pixel)
 
         '選択範囲を描画する
         If selectRect.X >= 0 And selectRect.Y >= 0 And selectRect.Width > 0 And selectRect.Height > 0 Then
@@ -524,7 +524,7 @@ Public Class LayoutControl
 #Region "マウス系"
 
     Dim mouseMode As enumMouseMode
-    Private couresBmp As Bitmap
+    Private courseBmp As Bitmap
     Private mouseMovePoint As Point
 
     Protected Overrides Sub OnMouseEnter(ByVal e As System.EventArgs)

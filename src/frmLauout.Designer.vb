@@ -68,7 +68,7 @@ Partial Class frmLauout
 	Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
 	Friend WithEvents MenuPrint As System.Windows.Forms.MenuItem
 	Friend WithEvents btnSelect As System.Windows.Forms.Button
-	Friend WithEvents numSaveBmp As System.Windows.Forms.MenuItem
+	Friend WithEvents menuSaveBmp As System.Windows.Forms.MenuItem
 	Friend WithEvents menuNew As System.Windows.Forms.MenuItem
 	Friend WithEvents Button18 As System.Windows.Forms.Button
 	Friend WithEvents Button19 As System.Windows.Forms.Button
@@ -151,7 +151,7 @@ Partial Class frmLauout
         Me.MenuItem3 = New System.Windows.Forms.MenuItem
         Me.MenuItem2 = New System.Windows.Forms.MenuItem
         Me.MenuItem5 = New System.Windows.Forms.MenuItem
-        Me.numSaveBmp = New System.Windows.Forms.MenuItem
+        Me.menuSaveBmp = New System.Windows.Forms.MenuItem
         Me.MenuItem8 = New System.Windows.Forms.MenuItem
         Me.MenuItem6 = New System.Windows.Forms.MenuItem
         Me.MenuPrint = New System.Windows.Forms.MenuItem
@@ -624,7 +624,7 @@ Partial Class frmLauout
         'MenuItem1
         '
         Me.MenuItem1.Index = 0
-        Me.MenuItem1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.menuNew, Me.MenuItem3, Me.MenuItem2, Me.MenuItem5, Me.numSaveBmp, Me.MenuItem8, Me.MenuItem6, Me.MenuPrint, Me.MenuItem7, Me.MenuItem4})
+        Me.MenuItem1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.menuNew, Me.MenuItem3, Me.MenuItem2, Me.MenuItem5, Me.menuSaveBmp, Me.MenuItem8, Me.MenuItem6, Me.MenuPrint, Me.MenuItem7, Me.MenuItem4})
         Me.MenuItem1.Text = "ファイル"
         '
         'menuNew
@@ -647,10 +647,10 @@ Partial Class frmLauout
         Me.MenuItem5.Index = 3
         Me.MenuItem5.Text = "-"
         '
-        'numSaveBmp
+        'menuSaveBmp
         '
-        Me.numSaveBmp.Index = 4
-        Me.numSaveBmp.Text = "画像(GIF)出力"
+        Me.menuSaveBmp.Index = 4
+        Me.menuSaveBmp.Text = "画像(GIF)出力"
         '
         'MenuItem8
         '

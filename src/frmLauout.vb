@@ -34,46 +34,46 @@ Public Class frmLauout
 		' earlier in this constructor happens before Application.Run and is not routed here.
 		AddHandler Application.ThreadException, AddressOf OnThreadException
 
-        Dim fgs As System.Reflection.Assembly
-        fgs = System.Reflection.Assembly.GetExecutingAssembly()
+        Dim ass As System.Reflection.Assembly
+        ass = System.Reflection.Assembly.GetExecutingAssembly()
         'ブロック画像の読み込み
-        glBlockImages(0) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.u1.gif"))
-        glBlockImages(1) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.u2.gif"))
-        glBlockImages(2) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.u3.gif"))
-        glBlockImages(3) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.u4.gif"))
-        glBlockImages(4) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.u0.gif"))
-        glBlockImages(5) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.u5.gif"))
-        glBlockImages(6) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.u6.gif"))
-        glBlockImages(7) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.u7.gif"))
-        glBlockImages(8) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.u8.gif"))
+        glBlockImages(0) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.u1.gif"))
+        glBlockImages(1) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.u2.gif"))
+        glBlockImages(2) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.u3.gif"))
+        glBlockImages(3) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.u4.gif"))
+        glBlockImages(4) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.u0.gif"))
+        glBlockImages(5) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.u5.gif"))
+        glBlockImages(6) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.u6.gif"))
+        glBlockImages(7) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.u7.gif"))
+        glBlockImages(8) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.u8.gif"))
 		' Slot 9 is not loaded, and no button here uses ImageType 9.
-		glBlockImages(10) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.u10.gif"))
-		glBlockImages(11) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.u11-45A.gif"))
-		glBlockImages(12) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.u12-45B.gif"))
-		glBlockImages(13) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.u13-45D.gif"))
-		glBlockImages(14) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.u14.gif"))
-		glBlockImages(15) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.u15-ov1.gif"))
-		glBlockImages(16) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.u16-ov2.gif"))
-		glBlockImages(17) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.u17-ov3.gif"))
-		glBlockImages(18) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.u18-ov4.gif"))
-		glBlockImages(19) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.u19-ov5.gif"))
+		glBlockImages(10) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.u10.gif"))
+		glBlockImages(11) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.u11-45A.gif"))
+		glBlockImages(12) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.u12-45B.gif"))
+		glBlockImages(13) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.u13-45D.gif"))
+		glBlockImages(14) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.u14.gif"))
+		glBlockImages(15) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.u15-ov1.gif"))
+		glBlockImages(16) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.u16-ov2.gif"))
+		glBlockImages(17) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.u17-ov3.gif"))
+		glBlockImages(18) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.u18-ov4.gif"))
+		glBlockImages(19) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.u19-ov5.gif"))
 		' Slots 20 to 23, 27, 28 and 31 to 33 reuse pictures of lower slots. Each still gets its
 		' own Bitmap from a fresh stream, so mirroring or changing one never touches another.
-		glBlockImages(20) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.u1.gif"))
-		glBlockImages(21) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.u5.gif"))
-		glBlockImages(22) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.u6.gif"))
-		glBlockImages(23) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.u7.gif"))
-		glBlockImages(24) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.U24-OV1.gif"))
-		glBlockImages(25) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.U25-OV2.gif"))
-		glBlockImages(26) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.U26-OV3.gif"))
-		glBlockImages(27) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.u6.gif"))
-		glBlockImages(28) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.u1.gif"))
-		glBlockImages(29) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.U29-OV4.gif"))
-		glBlockImages(30) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.U30-ov5.gif"))
-		glBlockImages(31) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.u5.gif"))
-		glBlockImages(32) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.u7.gif"))
-		glBlockImages(33) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.u1.gif"))
-		glBlockImages(34) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.U34-ov6.gif"))
+		glBlockImages(20) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.u1.gif"))
+		glBlockImages(21) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.u5.gif"))
+		glBlockImages(22) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.u6.gif"))
+		glBlockImages(23) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.u7.gif"))
+		glBlockImages(24) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.U24-OV1.gif"))
+		glBlockImages(25) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.U25-OV2.gif"))
+		glBlockImages(26) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.U26-OV3.gif"))
+		glBlockImages(27) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.u6.gif"))
+		glBlockImages(28) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.u1.gif"))
+		glBlockImages(29) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.U29-OV4.gif"))
+		glBlockImages(30) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.U30-ov5.gif"))
+		glBlockImages(31) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.u5.gif"))
+		glBlockImages(32) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.u7.gif"))
+		glBlockImages(33) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.u1.gif"))
+		glBlockImages(34) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.U34-ov6.gif"))
 		Dim l2 As Integer
 		' This loop reads slots 24 to 35 and writes slots 35 to 46, so it has to run after those
 		' slots are loaded above. Slots 47 and 48 are set after it, outside the range it writes.
@@ -84,8 +84,8 @@ Public Class frmLauout
 			glBlockImages(35 + l2) = CType(glBlockImages(l2 + 24).Clone(), Image)
 			glBlockImages(35 + l2).RotateFlip(RotateFlipType.RotateNoneFlipX)
 		Next
-		glBlockImages(47) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.u35.gif"))
-        glBlockImages(48) = New Bitmap(fgs.GetManifestResourceStream("MiniZ_Layout.u36.gif"))
+		glBlockImages(47) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.u35.gif"))
+        glBlockImages(48) = New Bitmap(ass.GetManifestResourceStream("MiniZ_Layout.u36.gif"))
 		'ツールボタンイメージ
 		InitializeComponent()
 
@@ -628,7 +628,7 @@ Public Class frmLauout
     ''' Only a name ending in exactly ".gif" is written, and any other ending is ignored without a
     ''' message.
     ''' </summary>
-    Private Sub numSaveBmp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numSaveBmp.Click
+    Private Sub numSaveBmp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuSaveBmp.Click
         '名前を付けて保存
         With SaveFileDialog1
             .Filter = "コース画像ファイル(*.gif)|*.gif"

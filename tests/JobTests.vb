@@ -196,7 +196,7 @@ Public Class JobTests
             ClickCell(f.Panel3, 0, 0)
             f.SaveFileDialog1.FileName = name
             AcceptDialog()
-            f.numSaveBmp.PerformClick()
+            f.menuSaveBmp.PerformClick()
         End Using
         Using img As New Bitmap(name)
             Assert.Equal(Imaging.ImageFormat.Gif.Guid, img.RawFormat.Guid)
@@ -215,7 +215,7 @@ Public Class JobTests
             name = Path.ChangeExtension(name, ".square.gif")
             f.SaveFileDialog1.FileName = name
             AcceptDialog()
-            f.numSaveBmp.PerformClick()
+            f.menuSaveBmp.PerformClick()
         End Using
         Using img As New Bitmap(name)
             Assert.Equal(part, img.GetPixel(9 * 32 + 16, 9 * 32 + 16).ToArgb())
