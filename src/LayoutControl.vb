@@ -367,8 +367,6 @@ Public Class LayoutControl
                 End If
                 Me.Invalidate()
             End If
-        Catch ex As Exception
-            Throw
         Finally
             If stream Is Nothing = False Then
                 stream.Close()
@@ -453,16 +451,11 @@ Public Class LayoutControl
         MyBase.OnPaint(e)
         Dim g As Graphics = e.Graphics
 
-        Dim w As Integer
-        Dim h As Integer
         Dim grpBmp As Graphics
         If Me.courseBmp Is Nothing Then
             Me.courseBmp = New Bitmap(_courseData._courseSize.Width, _courseData._courseSize.Height)
         End If
         grpBmp = Graphics.FromImage(Me.courseBmp)
-
-        w = CInt(_courseData._courseSize.Width / _courseData._blockSize)
-        h = CInt(_courseData._courseSize.Height / _courseData._blockSize)
 
         Dim size As Double
         size = _courseData._blockSize
@@ -529,8 +522,6 @@ Public Class LayoutControl
 
     Protected Overrides Sub OnMouseEnter(ByVal e As System.EventArgs)
         MyBase.OnMouseEnter(e)
-        Dim blockSize As Double
-        blockSize = _screenZoom / 100 * _courseData._blockSize
         If mouseMode = enumMouseMode.SET_PART Then
             _moveIcon.Show()
         Else
@@ -679,14 +670,14 @@ Public Class LayoutControl
         Dim blockSize As Double
 
         '移動中
-        If (mouseMovePoint.X - e.X Or CInt(mouseMovePoint.Y <> e.Y)) <> 0 Then
+        If mouseMovePoint.X <> e.X Or mouseMovePoint.Y <> e.Y Then
 
             mouseMovePoint.X = e.X
             mouseMovePoint.Y = e.Y
 
             _moveIcon.Show()
 
-            blockSize = CDbl(_screenZoom / 100) * _courseData._blockSize
+            blockSize = _screenZoom / 100 * _courseData._blockSize
 
             tempX = CInt(Int(e.X / blockSize) * blockSize)
             tempY = CInt(Int(e.Y / blockSize) * blockSize)
@@ -716,12 +707,7 @@ Public Class LayoutControl
 
     Protected Sub OnMouseDownSetPart(ByVal e As System.Windows.Forms.MouseEventArgs)
 
-        Dim w As Integer
-        Dim h As Integer
         If e.Button = MouseButtons.Left Then
-            w = CInt(_courseData._courseSize.Width / _courseData._blockSize)
-            h = CInt(_courseData._courseSize.Height / _courseData._blockSize)
-
             Dim blockSize As Double
             blockSize = _screenZoom / 100 * _courseData._blockSize
 

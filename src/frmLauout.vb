@@ -20,8 +20,7 @@ Public Class frmLauout
 	''' Retry and Ignore return from the handler and let the message loop carry on.
 	''' </summary>
 	Public Sub OnThreadException(ByVal sender As Object, ByVal t As ThreadExceptionEventArgs)
-		Dim result As DialogResult = DialogResult.Cancel
-		result = MessageBox.Show("Fatal Error", "Fatal Error", MessageBoxButtons.AbortRetryIgnore, MessageBoxIcon.Stop)
+		Dim result As DialogResult = MessageBox.Show("Fatal Error", "Fatal Error", MessageBoxButtons.AbortRetryIgnore, MessageBoxIcon.Stop)
 		If result = DialogResult.Abort Then
 			Application.Exit()
 		End If
@@ -299,8 +298,7 @@ Public Class frmLauout
 		' The Integer is converted to String implicitly here.
 		frmSize1.TextBox1.Text = Panel3.CourseSize.Width
 		frmSize1.TextBox2.Text = Panel3.CourseSize.Height
-		' The Size is boxed into an Object here and unboxed by the CType below.
-		Dim newSize As object
+		Dim newSize As Size
 		If frmSize1.ShowDialog() = DialogResult.OK Then
 			newSize = New Size(CInt(frmSize1.TextBox1.Text), CInt(frmSize1.TextBox2.Text))
 			Dim newPartSize As Integer = 50
@@ -310,7 +308,7 @@ Public Class frmLauout
 				newPartSize = 50
 			End If
 
-			Panel3.SetCourseSize(CType(newSize, System.Drawing.Size), newPartSize, True)
+			Panel3.SetCourseSize(newSize, newPartSize, True)
             Me.Label2.Text = Panel3.CourseSize.Width.ToString + " x " + Panel3.CourseSize.Height.ToString + "(cm)"
             Me.Label4.Text = Panel3.CourseBlockSize.ToString + "(cm)"
         End If
@@ -565,11 +563,9 @@ Public Class frmLauout
     ''' </summary>
     Private Sub Panel3_OnChangeCourseParts() Handles Panel3.OnChangeCourseParts
         Dim lcp As CourseParts
-        Dim lcpm As CourseParts
 
         Try
             lcp = Panel3.GetPartCount()
-            lcpm = Panel3.GetPartMaxCount()
 
             lblAna0Count.Text = lcp.Ana0Count
             lblAna1Count.Text = lcp.Ana1Count
@@ -648,7 +644,7 @@ Public Class frmLauout
         frmSize1 = New frmSize
         frmSize1.TextBox1.Text = Panel3.CourseSize.Width
         frmSize1.TextBox2.Text = Panel3.CourseSize.Height
-        Dim newSize As object
+        Dim newSize As Size
         If frmSize1.ShowDialog() = DialogResult.OK Then
             newSize = New Size(CInt(frmSize1.TextBox1.Text), CInt(frmSize1.TextBox2.Text))
             Dim newPartSize As Integer = 30
@@ -658,7 +654,7 @@ Public Class frmLauout
                 newPartSize = 50
             End If
 
-            Panel3.SetCourseSize(CType(newSize, System.Drawing.Size), newPartSize, False)
+            Panel3.SetCourseSize(newSize, newPartSize, False)
             Me.Label2.Text = Panel3.CourseSize.Width.ToString + " x " + Panel3.CourseSize.Height.ToString + "(cm)"
             Me.Label4.Text = Panel3.CourseBlockSize.ToString + "(cm)"
         End If
