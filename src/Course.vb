@@ -57,7 +57,7 @@ Public Class BlockImage
 
     Private _angle As Integer
     Private _Image As System.Drawing.Image
-    Private _ImageType As Integer = -1
+    Private _ImageType As Integer = LayoutControl.enumImageType.OFF
     Private _OnPaint As Boolean
 
     Property OnPaint() As Boolean
@@ -76,7 +76,7 @@ Public Class BlockImage
         End Get
         Set(ByVal value As Integer)
             _ImageType = value
-            If _ImageType = -1 Then
+            If _ImageType = LayoutControl.enumImageType.OFF Then
                 _Image = Nothing
             ElseIf _ImageType = -2 Then
                 _Image = Nothing

@@ -65,7 +65,7 @@ Public Class DragIcon
 					End If
 					gr.DrawImage(img, ix * dx, iy * dy, dx, dy)
 					img.Dispose()
-				ElseIf _blockImage(ix, iy).ImageType = -1 Then
+				ElseIf _blockImage(ix, iy).ImageType = LayoutControl.enumImageType.OFF Then
 					gr.FillRectangle(Brushes.White, ix * dx, iy * dy, dx, dy)
 				End If
 			Next iy

@@ -230,10 +230,10 @@ Public Class LayoutControl
             Next w
 
             'グローバルブロックの説明
-            grp.DrawImage(glBlockImages(0), 0, CInt(size * iHeight + size * 1), CInt(size), CInt(size))
-            grp.DrawImage(glBlockImages(2), 0, CInt(size * iHeight + size * 2), CInt(size), CInt(size))
-            grp.DrawImage(glBlockImages(1), 0, CInt(size * iHeight + size * 3), CInt(size), CInt(size))
-            grp.DrawImage(glBlockImages(3), 0, CInt(size * iHeight + size * 4), CInt(size), CInt(size))
+            grp.DrawImage(glBlockImages(enumImageType.NormalAna0), 0, CInt(size * iHeight + size * 1), CInt(size), CInt(size))
+            grp.DrawImage(glBlockImages(enumImageType.NormalAna1), 0, CInt(size * iHeight + size * 2), CInt(size), CInt(size))
+            grp.DrawImage(glBlockImages(enumImageType.NormalAna2), 0, CInt(size * iHeight + size * 3), CInt(size), CInt(size))
+            grp.DrawImage(glBlockImages(enumImageType.NormalConer), 0, CInt(size * iHeight + size * 4), CInt(size), CInt(size))
 
             Dim partCount As CourseParts = Me.GetPartCount()
             grp.DrawString("穴０     :" & partCount.Ana0Count & " 個", Me.Font, Brushes.Black, CInt(size * 2), CInt(size * iHeight + size * 1))
@@ -242,9 +242,9 @@ Public Class LayoutControl
             grp.DrawString("コーナー :" & partCount.ConerCount & " 個", Me.Font, Brushes.Black, CInt(size * 2), CInt(size * iHeight + size * 4))
 
             'BONUSブロックの説明
-            grp.DrawImage(glBlockImages(5), CInt(size * 5), CInt(size * iHeight + size * 1), CInt(size), CInt(size))
-            grp.DrawImage(glBlockImages(6), CInt(size * 5), CInt(size * iHeight + size * 2), CInt(size), CInt(size))
-            grp.DrawImage(glBlockImages(7), CInt(size * 5), CInt(size * iHeight + size * 3), CInt(size), CInt(size))
+            grp.DrawImage(glBlockImages(enumImageType.BonusConerB), CInt(size * 5), CInt(size * iHeight + size * 1), CInt(size), CInt(size))
+            grp.DrawImage(glBlockImages(enumImageType.BonusAna1B1), CInt(size * 5), CInt(size * iHeight + size * 2), CInt(size), CInt(size))
+            grp.DrawImage(glBlockImages(enumImageType.BonusAna1B2), CInt(size * 5), CInt(size * iHeight + size * 3), CInt(size), CInt(size))
             grp.DrawString("コーナーB:" & partCount.ConerBCount & " 個", Me.Font, Brushes.Black, CInt(size * 7), CInt(size * iHeight + size * 1))
             grp.DrawString("穴１B1   :" & partCount.Ana1B1Count & " 個", Me.Font, Brushes.Black, CInt(size * 7), CInt(size * iHeight + size * 2))
             grp.DrawString("穴１B2   :" & partCount.Ana1B2Count & " 個", Me.Font, Brushes.Black, CInt(size * 7), CInt(size * iHeight + size * 3))
@@ -425,10 +425,10 @@ Public Class LayoutControl
             Next w
 
             'グローバルブロックの説明
-            g.DrawImage(glBlockImages(0), 0, CInt(size * iHeight + size * 1), CInt(size), CInt(size))
-            g.DrawImage(glBlockImages(2), 0, CInt(size * iHeight + size * 2), CInt(size), CInt(size))
-            g.DrawImage(glBlockImages(1), 0, CInt(size * iHeight + size * 3), CInt(size), CInt(size))
-            g.DrawImage(glBlockImages(3), 0, CInt(size * iHeight + size * 4), CInt(size), CInt(size))
+            g.DrawImage(glBlockImages(enumImageType.NormalAna0), 0, CInt(size * iHeight + size * 1), CInt(size), CInt(size))
+            g.DrawImage(glBlockImages(enumImageType.NormalAna1), 0, CInt(size * iHeight + size * 2), CInt(size), CInt(size))
+            g.DrawImage(glBlockImages(enumImageType.NormalAna2), 0, CInt(size * iHeight + size * 3), CInt(size), CInt(size))
+            g.DrawImage(glBlockImages(enumImageType.NormalConer), 0, CInt(size * iHeight + size * 4), CInt(size), CInt(size))
 
             Dim partCount As CourseParts = Me.GetPartCount()
             g.DrawString("穴０     :" & partCount.Ana0Count & " 個", Me.Font, Brushes.Black, CInt(size * 2), CInt(size * iHeight + size * 1))
@@ -437,9 +437,9 @@ Public Class LayoutControl
             g.DrawString("コーナー :" & partCount.ConerCount & " 個", Me.Font, Brushes.Black, CInt(size * 2), CInt(size * iHeight + size * 4))
 
             'BONUSブロックの説明
-            g.DrawImage(glBlockImages(5), CInt(size * 5), CInt(size * iHeight + size * 1), CInt(size), CInt(size))
-            g.DrawImage(glBlockImages(6), CInt(size * 5), CInt(size * iHeight + size * 2), CInt(size), CInt(size))
-            g.DrawImage(glBlockImages(7), CInt(size * 5), CInt(size * iHeight + size * 3), CInt(size), CInt(size))
+            g.DrawImage(glBlockImages(enumImageType.BonusConerB), CInt(size * 5), CInt(size * iHeight + size * 1), CInt(size), CInt(size))
+            g.DrawImage(glBlockImages(enumImageType.BonusAna1B1), CInt(size * 5), CInt(size * iHeight + size * 2), CInt(size), CInt(size))
+            g.DrawImage(glBlockImages(enumImageType.BonusAna1B2), CInt(size * 5), CInt(size * iHeight + size * 3), CInt(size), CInt(size))
             g.DrawString("コーナーB:" & partCount.ConerBCount & " 個", Me.Font, Brushes.Black, CInt(size * 7), CInt(size * iHeight + size * 1))
             g.DrawString("穴１B1   :" & partCount.Ana1B1Count & " 個", Me.Font, Brushes.Black, CInt(size * 7), CInt(size * iHeight + size * 2))
             g.DrawString("穴１B2   :" & partCount.Ana1B2Count & " 個", Me.Font, Brushes.Black, CInt(size * 7), CInt(size * iHeight + size * 3))
