@@ -125,8 +125,8 @@ Public Class frmLauout
         Dim biss(0, 0) As BlockImage
         cip = New CourseIcon()
         biss(0, 0) = New BlockImage()
-        ' OFF (-1) has no slot in glBlockImages. It is distinct from -2, which the combination buttons
-        ' place in some cells.
+        ' OFF (-1) has no slot in glBlockImages. It is distinct from -2, which the combination
+        ' buttons place in some cells.
         biss(0, 0).ImageType = MiniZ_Layout.LayoutControl.enumImageType.OFF
         cip.BlockImages = biss
         Panel3.CourseIcon = cip
